@@ -16,7 +16,7 @@ namespace Matrox.ActiveMIL
 	[ComImport]
 	[TypeLibType(4160)]
 	[Guid("B9475B91-8F25-11D0-914B-00A024D24992")]
-	public interface IDigitizer
+	public interface IDigitizerControl
 	{
 		/// <summary>
 		/// First declared member, so its get takes vtable slot 7 and its set slot 8. Each later
@@ -2077,5 +2077,1621 @@ namespace Matrox.ActiveMIL
 		[MethodImpl(MethodImplOptions.InternalCall)]
 		[DispId(-552)]
 		void AboutBox();
+	}
+
+	/// <summary>Digitizer constants (values are invented for the stand-in; only names matter to callers).</summary>
+	public enum DigInitializationFlagConstants
+	{
+		digDefaultInitialization = 0,
+		digCompleteInitialization = 1,
+		digPartialInitialization = 2
+	}
+
+	public enum DigSignalSourceConstants
+	{
+		digSourceDefault = 0,
+		digSourceSoftware = 1,
+		digSourceInternal = 2,
+		digSourceHardwarePort0 = 16,
+		digSourceHardwarePort1 = 17
+	}
+
+	public enum DigGrabStartModeConstants
+	{
+		digStartOnAnyField = 0,
+		digStartOnOddField = 1,
+		digStartOnEvenField = 2
+	}
+
+	public enum DigGrabModeConstants
+	{
+		M_SYNCHRONOUS = 1,
+		M_ASYNCHRONOUS = 2,
+		M_ASYNCHRONOUS_QUEUED = 3
+	}
+
+	public enum DigSignalModeConstants
+	{
+		digEdgeRising = 1,
+		digEdgeFalling = 2,
+		digLevelHigh = 3,
+		digLevelLow = 4
+	}
+
+	public enum DigInputGainConstants
+	{
+		digGain0 = 0,
+		digGain1 = 1,
+		digGain2 = 2,
+		digGain3 = 3
+	}
+
+	public enum DigUserFormatConstants
+	{
+		digFormatTTL = 1,
+		digFormatLVDS = 2,
+		digFormatRS422 = 3,
+		digFormatOpto = 4
+	}
+
+	public enum DigLUTPaletteConstants
+	{
+		digLUTIdentity = 0,
+		digLUTInverse = 1,
+		digLUTPseudoColor = 2
+	}
+
+	public enum DigSoundTypeConstants
+	{
+		digSoundMono = 1,
+		digSoundStereo = 2
+	}
+
+	public enum DigDataTypeConstants
+	{
+		digUnsigned = 1,
+		digSigned = 2
+	}
+
+	public enum DigColorModeConstants
+	{
+		digMonochrome = 1,
+		digRGB = 2,
+		digYUV = 3
+	}
+
+	public enum DigScanModeConstants
+	{
+		digInterlaced = 1,
+		digProgressive = 2,
+		digLineScan = 3
+	}
+
+	public enum DigInputModeConstants
+	{
+		digAnalog = 1,
+		digDigital = 2
+	}
+
+	public enum DigChannelConstants
+	{
+		digChannelDefault = 0,
+		digChannel0 = 1,
+		digChannel1 = 2,
+		digChannel2 = 4,
+		digChannel3 = 8
+	}
+
+	public enum DigGrabFailCheckConstants
+	{
+		digGrabFailCheckDisabled = 0,
+		digGrabFailCheckEnabled = 1
+	}
+
+	public enum DigInquireAndControlConstants
+	{
+		digSourceSizeX = 1,
+		digSourceSizeY = 2,
+		digGrabScale = 3
+	}
+
+	public enum DigGrabWaitConstants
+	{
+		digGrabEnd = 1,
+		digGrabFrameEnd = 2,
+		digGrabFieldEnd = 3
+	}
+
+	public enum DigSoftwareTriggerTypeConstants
+	{
+		digGrabTrigger = 1,
+		DigTriggerLevel = 2,
+		digTimerTrigger = 3
+	}
+
+	public enum DigFocusModeConstants
+	{
+		digSmartScan = 1,
+		digScanAll = 2,
+		DigHighPassFilter = 4
+	}
+
+	public enum DigGrabDirectionConstants
+	{
+		digForward = 1,
+		digReverse = 2
+	}
+
+	public enum DigPropertyPagesConstants
+	{
+		digGeneralPage = 1,
+		digGrabPage = 2,
+		digTriggerPage = 4,
+		digExposurePage = 8,
+		digAllPropertyPages = 16777215,
+		DigPageAll = 16777215
+	}
+
+	public enum DigScaleQualityConstants
+	{
+		digScaleQualityDefault = 0,
+		digScaleQualityFast = 1,
+		digScaleQualityHigh = 2
+	}
+
+	public enum DigExposureClockSourceConstants
+	{
+		digClockDefault = 0,
+		digClockInternal = 1,
+		digClockExternal = 2
+	}
+
+	public enum DigInterpolationModeConstants
+	{
+		digNearestNeighbor = 1,
+		digBilinear = 2
+	}
+
+	public enum DigInputFilterConstants
+	{
+		digFilterDisabled = 0,
+		digFilterLowPass = 1,
+		digFilterNotch = 2
+	}
+
+	public enum DigOperationConstants
+	{
+		M_GRAB = 1,
+		M_GRAB_TO_AVI_FILE = 2
+	}
+
+	public enum DigSynchronizationModeConstants
+	{
+		M_NO_CALLBACK = 0,
+		M_CALLBACK = 1
+	}
+
+	/// <summary>Sub-object of the digitizer or display; callers use no member of it.</summary>
+	[ComImport]
+	[TypeLibType(4160)]
+	[Guid("7B83ED1A-AB8A-48A5-A955-B7F4DE2A54F1")]
+	public interface LUT
+	{
+	}
+
+	[ComImport]
+	[TypeLibType(4160)]
+	[Guid("272E6EE2-7717-4FD7-9B28-FDFD8A31D517")]
+	public interface FocusParameters
+	{
+	}
+
+	[ComImport]
+	[TypeLibType(4160)]
+	[Guid("3B66A76A-FC00-4325-900C-E16FCC3FDEB6")]
+	public interface SerialPort
+	{
+	}
+
+	[ComImport]
+	[TypeLibType(4160)]
+	[Guid("DF763E81-EE7C-4D60-9697-99C67613C44F")]
+	public interface Bayer
+	{
+	}
+
+	[ComImport]
+	[TypeLibType(4160)]
+	[Guid("6F3CB777-E71B-4187-BE1E-80385DA791FC")]
+	public interface DigitizerUserBits
+	{
+	}
+
+	[ComImport]
+	[TypeLibType(4160)]
+	[Guid("E8141139-251D-4A76-AC81-FDE02E1DF833")]
+	public interface ExternalWindow
+	{
+	}
+
+	/// <summary>Rectangle in pixels; Digitizer.InputRegion and GraphicContext.DrawingRegion.</summary>
+	[ComImport]
+	[TypeLibType(4160)]
+	[Guid("3125DE78-93E3-4A69-A168-48DFD0A8E4E4")]
+	public interface RegionOfInterest
+	{
+		[DispId(1)]
+		int StartX
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(1)]
+			get;
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(1)]
+			[param: In]
+			set;
+		}
+
+		[DispId(2)]
+		int StartY
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(2)]
+			get;
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(2)]
+			[param: In]
+			set;
+		}
+
+		[DispId(3)]
+		int EndX
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(3)]
+			get;
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(3)]
+			[param: In]
+			set;
+		}
+
+		[DispId(4)]
+		int EndY
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(4)]
+			get;
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(4)]
+			[param: In]
+			set;
+		}
+	}
+
+	/// <summary>Grabs a sequence into an array of images (Digitizer.MultipleBuffering).</summary>
+	[ComImport]
+	[TypeLibType(4160)]
+	[Guid("4E30FB8C-0E58-4A9B-BAA1-ED1D0F96E3F1")]
+	public interface MultipleBuffering
+	{
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		[DispId(1)]
+		void Process([In]DigOperationConstants Operation, [In][MarshalAs(UnmanagedType.Struct)] object Images);
+
+		[DispId(2)]
+		DigSynchronizationModeConstants SynchronizationMode
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(2)]
+			get;
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(2)]
+			[param: In]
+			set;
+		}
+
+		[DispId(3)]
+		int SequenceCount
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(3)]
+			get;
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(3)]
+			[param: In]
+			set;
+		}
+
+		[DispId(4)]
+		int NumberOfFrameProcessed
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(4)]
+			get;
+		}
+
+		[DispId(5)]
+		int NumberOfFrameMissed
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(5)]
+			get;
+		}
+
+		[DispId(6)]
+		double FrameRate
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(6)]
+			get;
+		}
+
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		[DispId(7)]
+		void Halt([In]bool Wait);
+	}
+
+	/// <summary>Event source interface of the digitizer control.</summary>
+	[ComImport]
+	[InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
+	[TypeLibType(4096)]
+	[Guid("4C8CB46B-464E-48BD-9C7E-E94CA4B12165")]
+	public interface IDigitizerEvents
+	{
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		[DispId(1)]
+		void GrabStart();
+
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		[DispId(2)]
+		void GrabEnd();
+
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		[DispId(3)]
+		void GrabFrameStart();
+
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		[DispId(4)]
+		void GrabFieldEnd();
+
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		[DispId(5)]
+		void GrabFrameEnd();
+
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		[DispId(6)]
+		void GrabFieldEndOdd();
+
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		[DispId(7)]
+		void GrabFieldEndEven();
+
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		[DispId(8)]
+		void FrameStart();
+
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		[DispId(9)]
+		void FieldStart();
+
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		[DispId(10)]
+		void FieldStartOdd();
+
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		[DispId(11)]
+		void FieldStartEven();
+
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		[DispId(12)]
+		void MoveLens([In]int Position);
+
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		[DispId(13)]
+		void SerialPortData();
+
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		[DispId(14)]
+		void CameraLock();
+
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		[DispId(15)]
+		void CameraPresent();
+
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		[DispId(16)]
+		void ProcessModifiedImage([In]int ImageIndex);
+
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		[DispId(17)]
+		void UserBitChanged([In]int UserBitIndex);
+
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		[DispId(18)]
+		void GrabLine([In]int LineNumber);
+
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		[DispId(19)]
+		void GrabLineEnd([In]int LineNumber);
+	}
+
+	/// <summary>Display constants.</summary>
+	public enum DispOverlayKeyConditionConstants
+	{
+		dispKeyEqual = 1,
+		dispKeyNotEqual = 2,
+		dispKeyAlways = 3,
+		dispKeyNever = 4
+	}
+
+	public enum DispPaletteModeConstants
+	{
+		dispPaletteDefault = 0,
+		dispPaletteGray = 1,
+		dispPaletteImage = 2
+	}
+
+	public enum DispDataTypeConstants
+	{
+		dispUnsigned = 1,
+		dispSigned = 2
+	}
+
+	public enum DispInitializationFlagConstants
+	{
+		dispDefaultInitialization = 0,
+		dispCompleteInitialization = 1
+	}
+
+	public enum DispDisplayTypeConstants
+	{
+		dispWindowed = 1,
+		dispExternalWindow = 2,
+		dispAuxiliary = 3
+	}
+
+	public enum DispViewModeConstants
+	{
+		dispViewTransparent = 0,
+		dispViewAutoScale = 1,
+		dispViewMultiBytes = 2,
+		dispViewBitShift = 3
+	}
+
+	public enum DispSyncType
+	{
+		dispSyncDefault = 0,
+		dispSyncNone = 1,
+		dispSyncVertical = 2
+	}
+
+	public enum DispOverlayKeyModeConstants
+	{
+		dispKeyOnColor = 1,
+		dispKeyOnAlpha = 2
+	}
+
+	public enum DispInterpolationModeConstants
+	{
+		dispNearestNeighbor = 1,
+		dispBilinear = 2
+	}
+
+	public enum DispSelectedLUTConstants
+	{
+		dispLUTDefault = 0,
+		dispLUTImage = 1,
+		dispLUTOverlay = 2
+	}
+
+	public enum DispInquireAndControlConstants
+	{
+		dispWindowSizeX = 1,
+		dispWindowSizeY = 2,
+		dispOverlayBufferId = 3
+	}
+
+	public enum DispPropertyPagesConstants
+	{
+		dispGeneralPage = 1,
+		dispOverlayPage = 2,
+		dispAllPropertyPages = 16777215
+	}
+
+	public enum DispClearOverlayConstants
+	{
+		M_COLOR_BLACK = 0,
+		M_DEFAULT = 268435456
+	}
+
+	/// <summary>Dual interface of the display control (AxMDisplay's ocx). Members in DispId order; keep that order.</summary>
+	[ComImport]
+	[TypeLibType(4160)]
+	[Guid("89B03CC5-F87E-4C56-B82C-DC3142F0B320")]
+	public interface IDisplayControl
+	{
+		[DispId(1)]
+		string Format
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(1)]
+			[return: MarshalAs(UnmanagedType.BStr)]
+			get;
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(1)]
+			[param: In]
+			[param: MarshalAs(UnmanagedType.BStr)]
+			set;
+		}
+
+		[DispId(2)]
+		bool OverlapEnabled
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(2)]
+			get;
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(2)]
+			[param: In]
+			set;
+		}
+
+		[DispId(3)]
+		bool MoveEnabled
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(3)]
+			get;
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(3)]
+			[param: In]
+			set;
+		}
+
+		[DispId(4)]
+		bool Display16To8
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(4)]
+			get;
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(4)]
+			[param: In]
+			set;
+		}
+
+		[DispId(5)]
+		int Display16To8Shift
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(5)]
+			get;
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(5)]
+			[param: In]
+			set;
+		}
+
+		[DispId(6)]
+		bool OverlayDestructive
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(6)]
+			get;
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(6)]
+			[param: In]
+			set;
+		}
+
+		[DispId(7)]
+		bool OverlayFlicker
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(7)]
+			get;
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(7)]
+			[param: In]
+			set;
+		}
+
+		[DispId(8)]
+		bool OverlayVisible
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(8)]
+			get;
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(8)]
+			[param: In]
+			set;
+		}
+
+		[DispId(9)]
+		bool PaletteCollapse
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(9)]
+			get;
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(9)]
+			[param: In]
+			set;
+		}
+
+		[DispId(10)]
+		int SnapX
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(10)]
+			get;
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(10)]
+			[param: In]
+			set;
+		}
+
+		[DispId(11)]
+		int SnapY
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(11)]
+			get;
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(11)]
+			[param: In]
+			set;
+		}
+
+		[DispId(12)]
+		int ThreadPriority
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(12)]
+			get;
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(12)]
+			[param: In]
+			set;
+		}
+
+		[DispId(13)]
+		bool UpdateEnabled
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(13)]
+			get;
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(13)]
+			[param: In]
+			set;
+		}
+
+		[DispId(14)]
+		int DesktopSizeX
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(14)]
+			get;
+		}
+
+		[DispId(15)]
+		int DesktopSizeY
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(15)]
+			get;
+		}
+
+		[DispId(16)]
+		int SizeX
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(16)]
+			get;
+		}
+
+		[DispId(17)]
+		int SizeY
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(17)]
+			get;
+		}
+
+		[DispId(18)]
+		bool ResizeEnabled
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(18)]
+			get;
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(18)]
+			[param: In]
+			set;
+		}
+
+		[DispId(19)]
+		bool AutomaticAllocation
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(1028)]
+			[DispId(19)]
+			get;
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(1028)]
+			[DispId(19)]
+			[param: In]
+			set;
+		}
+
+		[DispId(20)]
+		int OffsetX
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(20)]
+			get;
+		}
+
+		[DispId(21)]
+		int OffsetY
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(21)]
+			get;
+		}
+
+		[DispId(22)]
+		bool OverlayKeySupported
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(22)]
+			get;
+		}
+
+		[DispId(23)]
+		double PanX
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(23)]
+			get;
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(23)]
+			[param: In]
+			set;
+		}
+
+		[DispId(24)]
+		double PanY
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(24)]
+			get;
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(24)]
+			[param: In]
+			set;
+		}
+
+		[DispId(25)]
+		double ZoomX
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(25)]
+			get;
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(25)]
+			[param: In]
+			set;
+		}
+
+		[DispId(26)]
+		double ZoomY
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(26)]
+			get;
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(26)]
+			[param: In]
+			set;
+		}
+
+		[DispId(27)]
+		uint OverlayKeyColor
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(27)]
+			[return: ComAliasName("stdole.OLE_COLOR")]
+			get;
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(27)]
+			[param: In]
+			[param: ComAliasName("stdole.OLE_COLOR")]
+			set;
+		}
+
+		[DispId(28)]
+		DispOverlayKeyConditionConstants OverlayKeyCondition
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(28)]
+			get;
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(28)]
+			[param: In]
+			set;
+		}
+
+		[DispId(29)]
+		DispPaletteModeConstants PaletteMode
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(29)]
+			get;
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(29)]
+			[param: In]
+			set;
+		}
+
+		[DispId(30)]
+		IImage OverlayBuffer
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(1024)]
+			[DispId(30)]
+			[return: MarshalAs(UnmanagedType.Interface)]
+			get;
+		}
+
+		[DispId(31)]
+		bool OverlayWriting
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(31)]
+			get;
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(31)]
+			[param: In]
+			set;
+		}
+
+		[DispId(32)]
+		bool FrameStartEvent
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(32)]
+			get;
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(32)]
+			[param: In]
+			set;
+		}
+
+		[DispId(33)]
+		bool HardwareZoom
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(33)]
+			get;
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(33)]
+			[param: In]
+			set;
+		}
+
+		[DispId(34)]
+		bool HardwarePan
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(34)]
+			get;
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(34)]
+			[param: In]
+			set;
+		}
+
+		[DispId(35)]
+		int DataDepth
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(35)]
+			get;
+		}
+
+		[DispId(36)]
+		DispDataTypeConstants DataType
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(36)]
+			get;
+		}
+
+		[DispId(37)]
+		bool DesktopLocked
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(37)]
+			get;
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(37)]
+			[param: In]
+			set;
+		}
+
+		[DispId(38)]
+		int DeviceNumber
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(1028)]
+			[DispId(38)]
+			get;
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(1028)]
+			[DispId(38)]
+			[param: In]
+			set;
+		}
+
+		[DispId(39)]
+		bool DirectWriting
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(39)]
+			get;
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(39)]
+			[param: In]
+			set;
+		}
+
+		[DispId(40)]
+		DispInitializationFlagConstants InitializationFlag
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(1028)]
+			[DispId(40)]
+			get;
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(1028)]
+			[DispId(40)]
+			[param: In]
+			set;
+		}
+
+		[DispId(41)]
+		int MilID
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(1024)]
+			[DispId(41)]
+			get;
+		}
+
+		[DispId(42)]
+		int NumberOfBands
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(42)]
+			get;
+		}
+
+		[DispId(43)]
+		int UserWindow
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(1024)]
+			[DispId(43)]
+			get;
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(1024)]
+			[DispId(43)]
+			[param: In]
+			set;
+		}
+
+		[DispId(44)]
+		bool ReservedColorsOptimization
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(44)]
+			get;
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(44)]
+			[param: In]
+			set;
+		}
+
+		[DispId(45)]
+		bool PropertyValidation
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(1028)]
+			[DispId(45)]
+			get;
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(1028)]
+			[DispId(45)]
+			[param: In]
+			set;
+		}
+
+		[DispId(46)]
+		DispDisplayTypeConstants DisplayType
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(46)]
+			get;
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(46)]
+			[param: In]
+			set;
+		}
+
+		[DispId(47)]
+		IImage DirectBuffer
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(1024)]
+			[DispId(47)]
+			[return: MarshalAs(UnmanagedType.Interface)]
+			get;
+		}
+
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		[TypeLibFunc(64)]
+		[DispId(48)]
+		void OverlayLUTEnabled_Deprecated([In]bool retval);
+
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		[TypeLibFunc(64)]
+		[DispId(48)]
+		bool OverlayLUTEnabled_Deprecated();
+
+		[DispId(49)]
+		bool IsAllocated
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(1024)]
+			[DispId(49)]
+			get;
+		}
+
+		[DispId(50)]
+		ExternalWindow ExternalWindow
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(1024)]
+			[DispId(50)]
+			[return: MarshalAs(UnmanagedType.Interface)]
+			get;
+		}
+
+		[DispId(51)]
+		object OwnerSystem
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(1024)]
+			[DispId(51)]
+			[return: MarshalAs(UnmanagedType.IDispatch)]
+			get;
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(1024)]
+			[DispId(51)]
+			[param: In]
+			[param: MarshalAs(UnmanagedType.IDispatch)]
+			set;
+		}
+
+		[DispId(52)]
+		object Buffer
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(1024)]
+			[DispId(52)]
+			[return: MarshalAs(UnmanagedType.Struct)]
+			get;
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(1024)]
+			[DispId(52)]
+			[param: In]
+			[param: MarshalAs(UnmanagedType.Struct)]
+			set;
+		}
+
+		[DispId(53)]
+		LUT LUT
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(1024)]
+			[DispId(53)]
+			[return: MarshalAs(UnmanagedType.Interface)]
+			get;
+		}
+
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		[DispId(54)]
+		void Control([In]DispInquireAndControlConstants ControlType, [In][MarshalAs(UnmanagedType.Struct)] object ControlValue);
+
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		[DispId(55)]
+		[return: MarshalAs(UnmanagedType.Struct)]
+		object Inquire([In]DispInquireAndControlConstants ParamToInquire);
+
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		[DispId(56)]
+		void Allocate();
+
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		[DispId(57)]
+		void Free();
+
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		[DispId(58)]
+		void Update();
+
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		[DispId(59)]
+		void Modified([In]int ModificationType = 268435456);
+
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		[DispId(60)]
+		void Pan([In]double XOffset, [In]double YOffset);
+
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		[DispId(61)]
+		void Zoom([In]double XFactor, [In]double YFactor, [In]bool Incremental = false);
+
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		[DispId(62)]
+		void ClearOverlay([In]DispClearOverlayConstants Color = DispClearOverlayConstants.M_DEFAULT);
+
+		[DispId(63)]
+		object Image
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(1024)]
+			[DispId(63)]
+			[return: MarshalAs(UnmanagedType.IDispatch)]
+			get;
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(1024)]
+			[DispId(63)]
+			[param: In]
+			[param: MarshalAs(UnmanagedType.IDispatch)]
+			set;
+		}
+
+		[DispId(64)]
+		IImage OverlayImage
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(1024)]
+			[DispId(64)]
+			[return: MarshalAs(UnmanagedType.Interface)]
+			get;
+		}
+
+		[DispId(65)]
+		IImage DirectImage
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(1024)]
+			[DispId(65)]
+			[return: MarshalAs(UnmanagedType.Interface)]
+			get;
+		}
+
+		[DispId(66)]
+		bool LUTEnabled
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(66)]
+			get;
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(66)]
+			[param: In]
+			set;
+		}
+
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		[TypeLibFunc(64)]
+		[DispId(67)]
+		[return: MarshalAs(UnmanagedType.Interface)]
+		LUT OverlayLUT_Deprecated();
+
+		[DispId(68)]
+		DispViewModeConstants ViewMode
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(68)]
+			get;
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(68)]
+			[param: In]
+			set;
+		}
+
+		[DispId(69)]
+		int ViewBitShift
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(69)]
+			get;
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(69)]
+			[param: In]
+			set;
+		}
+
+		[DispId(70)]
+		string ScriptText
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(1092)]
+			[DispId(70)]
+			[return: MarshalAs(UnmanagedType.BStr)]
+			get;
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(1092)]
+			[DispId(70)]
+			[param: In]
+			[param: MarshalAs(UnmanagedType.BStr)]
+			set;
+		}
+
+		[DispId(71)]
+		object Script
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(1092)]
+			[DispId(71)]
+			[return: MarshalAs(UnmanagedType.IDispatch)]
+			get;
+		}
+
+		[DispId(-515)]
+		int hWnd
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(1024)]
+			[DispId(-515)]
+			get;
+		}
+
+		[DispId(-501)]
+		uint BackColor
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(-501)]
+			[return: ComAliasName("stdole.OLE_COLOR")]
+			get;
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(-501)]
+			[param: In]
+			[param: ComAliasName("stdole.OLE_COLOR")]
+			set;
+		}
+
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		[TypeLibFunc(64)]
+		[DispId(72)]
+		void Name_Deprecated([In][MarshalAs(UnmanagedType.BStr)] string retval);
+
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		[TypeLibFunc(64)]
+		[DispId(72)]
+		[return: MarshalAs(UnmanagedType.BStr)]
+		string Name_Deprecated();
+
+		[DispId(73)]
+		string OwnerSystemName
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(73)]
+			[return: MarshalAs(UnmanagedType.BStr)]
+			get;
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(73)]
+			[param: In]
+			[param: MarshalAs(UnmanagedType.BStr)]
+			set;
+		}
+
+		[DispId(74)]
+		string ImageName
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(74)]
+			[return: MarshalAs(UnmanagedType.BStr)]
+			get;
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(74)]
+			[param: In]
+			[param: MarshalAs(UnmanagedType.BStr)]
+			set;
+		}
+
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		[DispId(75)]
+		void ShowPropertyPages(
+			[In]DispPropertyPagesConstants Pages = DispPropertyPagesConstants.dispAllPropertyPages,
+			[In][MarshalAs(UnmanagedType.BStr)] string Caption = "",
+			[In]int hWndParent = 0,
+			[In]bool Reserved = true);
+
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		[TypeLibFunc(64)]
+		[DispId(76)]
+		int EnumeratePropertyValues(
+			[In][MarshalAs(UnmanagedType.BStr)] string PropertyName,
+			[In][Out][MarshalAs(UnmanagedType.Struct)] ref object ValueNames,
+			[In][Out][MarshalAs(UnmanagedType.Struct)] ref object Values);
+
+		[DispId(77)]
+		DispSyncType SyncType
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(77)]
+			get;
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(77)]
+			[param: In]
+			set;
+		}
+
+		[DispId(78)]
+		bool NoTearing
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(78)]
+			get;
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(78)]
+			[param: In]
+			set;
+		}
+
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		[TypeLibFunc(64)]
+		[DispId(79)]
+		bool CanChangePropertyNow([In][MarshalAs(UnmanagedType.BStr)] string PropertyName);
+
+		[DispId(80)]
+		DispOverlayKeyModeConstants OverlayKeyMode
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(80)]
+			get;
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(80)]
+			[param: In]
+			set;
+		}
+
+		[DispId(81)]
+		bool FillDisplay
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(81)]
+			get;
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(81)]
+			[param: In]
+			set;
+		}
+
+		[DispId(82)]
+		DispInterpolationModeConstants InterpolationMode
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(82)]
+			get;
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(82)]
+			[param: In]
+			set;
+		}
+
+		[DispId(83)]
+		bool CenterDisplay
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(83)]
+			get;
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(83)]
+			[param: In]
+			set;
+		}
+
+		[DispId(84)]
+		DispSelectedLUTConstants SelectedLUT
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(84)]
+			get;
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[TypeLibFunc(4)]
+			[DispId(84)]
+			[param: In]
+			set;
+		}
+
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		[DispId(-552)]
+		void AboutBox();
+	}
+
+	/// <summary>Event source interface of the display control.</summary>
+	[ComImport]
+	[InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
+	[TypeLibType(4096)]
+	[Guid("6107933D-4F73-45ED-95D6-426B56B91699")]
+	public interface IDisplayEvents
+	{
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		[DispId(-600)]
+		void Click();
+
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		[DispId(-601)]
+		void DblClick();
+
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		[DispId(-602)]
+		void KeyDown([In][Out] ref short KeyCode, [In]short Shift);
+
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		[DispId(-603)]
+		void KeyPress([In][Out] ref short KeyAscii);
+
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		[DispId(-604)]
+		void KeyUp([In][Out] ref short KeyCode, [In]short Shift);
+
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		[DispId(-605)]
+		void MouseDown([In]short Button, [In]short Shift, [In]int X, [In]int Y);
+
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		[DispId(-606)]
+		void MouseMove([In]short Button, [In]short Shift, [In]int X, [In]int Y);
+
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		[DispId(-607)]
+		void MouseUp([In]short Button, [In]short Shift, [In]int X, [In]int Y);
+
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		[DispId(1)]
+		void Paint([In]int hDC);
+
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		[DispId(2)]
+		void Zoom([In]double ZoomX, [In]double ZoomY);
+
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		[DispId(3)]
+		void ScrollVertical([In]int Position);
+
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		[DispId(4)]
+		void ScrollHorizontal([In]int Position);
+
+		[MethodImpl(MethodImplOptions.InternalCall)]
+		[DispId(5)]
+		void FrameStart();
 	}
 }

@@ -55,6 +55,7 @@ Public Class frmExample
 
         'This call is required by the Windows Form Designer.
         InitializeComponent()
+        ImagingRuntime.Activation.Activate(Me)
 
     End Sub
 

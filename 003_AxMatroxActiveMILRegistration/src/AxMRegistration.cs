@@ -430,6 +430,8 @@ namespace AxMatrox.ActiveMIL.Registration
 				System.Diagnostics.Debug.Fail("Exception occured while detaching the Ax event sink. " + ex.ToString());
 			}
 		}
+		protected override void SetVisibleCore(bool value) { AxMatrox.ActiveMIL.AxHostSupport.SetVisibleCore(this, value, base.SetVisibleCore); }
+
 		protected override void AttachInterfaces() 
 		{
 			try {

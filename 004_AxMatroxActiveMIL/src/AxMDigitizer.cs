@@ -3069,6 +3069,8 @@ namespace AxMatrox.ActiveMIL
             }
         }
 
+        protected override void SetVisibleCore(bool value) { AxHostSupport.SetVisibleCore(this, value, base.SetVisibleCore); }
+
         override protected void AttachInterfaces()
         {
             try

@@ -768,7 +768,7 @@ namespace AxMatrox.ActiveMIL
 
 				// The control stores this color as an OLE color, typed as System.UInt32 by the
 				// ComAliasName attribute. It is converted to a .NET Color on the way out.
-				return GetColorFromOleColor(ocx.OverlayKeyColor);
+				return ColorTranslator.FromOle((int)ocx.OverlayKeyColor);
 			}
 			set
 			{
@@ -779,7 +779,7 @@ namespace AxMatrox.ActiveMIL
 							
 				
 				// The value is converted back to an OLE color before it reaches the control.
-				ocx.OverlayKeyColor = GetOleColorFromColor(value);
+				ocx.OverlayKeyColor = (uint)ColorTranslator.ToOle(value);
 
 			}
 		}
@@ -1691,9 +1691,9 @@ namespace AxMatrox.ActiveMIL
 				// The getter falls back to the AxHost value both while the control is not attached
 				// and while PropsValid() is false. So reading BackColor never throws, unlike the
 				// other properties.
-				if (ocx != null && PropsValid())
+				if (ocx != null && AxHostSupport.PropsValid(PropsValid))
 				{
-					return GetColorFromOleColor(ocx.BackColor);
+					return ColorTranslator.FromOle((int)ocx.BackColor);
 				}
 				else
 				{
@@ -1713,7 +1713,7 @@ namespace AxMatrox.ActiveMIL
 				{
 					// The control takes an OLE color. The conversion maps the .NET Color to that
 					// form and back in the getter.
-					ocx.BackColor = GetOleColorFromColor(value);
+					ocx.BackColor = (uint)ColorTranslator.ToOle(value);
 				}
 			}
 		}
@@ -2526,6 +2526,10 @@ namespace AxMatrox.ActiveMIL
 		}
 
 		// Create the embedded control interfaces.
+		protected override void WndProc(ref Message m) { AxHostSupport.WndProc(this, ref m, base.WndProc); }
+
+		protected override void SetVisibleCore(bool value) { AxHostSupport.SetVisibleCore(this, value, base.SetVisibleCore); }
+
 		protected override void AttachInterfaces()
 		{
 			// If the cast or GetOcx fails, the exception is swallowed and the field stays null.

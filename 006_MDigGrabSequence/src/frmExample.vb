@@ -69,6 +69,7 @@ Partial Public Class frmExample
 
         'This call is required by the Windows Form Designer.
         InitializeComponent()
+        ImagingRuntime.Activation.Activate(Me)
 
         'Add any initialization after the InitializeComponent() call
 

@@ -22,6 +22,7 @@ Public Class frmExample
 
         'This call is required by the Windows Form Designer.
         InitializeComponent()
+        ImagingRuntime.Activation.Activate(Me)
 
         'Add any initialization after the InitializeComponent() call
     End Sub
@@ -160,7 +161,7 @@ Public Class frmExample
                     BoxCenterXFp = 0.5 * ArrayOfImages(ImageIndex - 1).SizeX
                     BoxCenterYFp = 0.5 * ArrayOfImages(ImageIndex - 1).SizeY
                     ' Maps the source center onto the mosaic, where the cross is drawn.
-                    Registration.ConvertCoordinate(ImageIndex, _
+                    Registration.ConvertCoordinate(ImageIndex - 1, _
                                                    -2147483646, _
                                                    BoxCenterXFp, _
                                                    BoxCenterYFp, _

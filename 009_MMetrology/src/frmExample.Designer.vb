@@ -4,6 +4,7 @@ Partial Class frmExample
     Public Sub New()
         MyBase.New()
         InitializeComponent()
+        ImagingRuntime.Activation.Activate(Me)
     End Sub
 
     Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)

@@ -1,0 +1,29 @@
+using System;
+using System.ComponentModel;
+using System.Windows.Forms;
+
+namespace AxMatrox.ActiveMIL.Calibration
+{
+    // Windows Forms host for the calibration control; the programs only refer to it by name.
+    [AxHost.ClsidAttribute("{b614434f-e755-49e8-ad34-9029ed57df06}")]
+    [DesignTimeVisibleAttribute(true)]
+    public class AxMCalibration : AxHost
+    {
+        private Matrox.ActiveMIL.Calibration.ICalibrationControl ocx = null;
+
+        public AxMCalibration() : base("b614434f-e755-49e8-ad34-9029ed57df06")
+        {
+        }
+
+        override protected void AttachInterfaces()
+        {
+            try
+            {
+                ocx = (Matrox.ActiveMIL.Calibration.ICalibrationControl)GetOcx();
+            }
+            catch
+            {
+            }
+        }
+    }
+}
