@@ -28,12 +28,13 @@ namespace AxMatrox.ActiveMIL
         }
 
         /// <summary>Mono's AxHost hands every message to DefWndProc, so the control would never
-        /// move, resize or paint. Creation and focus loss stay there: Control would call AxHost's
-        /// OnHandleCreated and OnLostFocus, which Mono does not implement.</summary>
+        /// move or resize. Creation and focus loss stay there (Control would call AxHost's
+        /// OnHandleCreated and OnLostFocus, which Mono does not implement), and so does painting,
+        /// which is the contained windows' own.</summary>
         public static void WndProc(Control control, ref Message m, WndProcHandler axHostWndProc)
         {
-            const int WM_CREATE = 0x0001, WM_KILLFOCUS = 0x0008;
-            if (onMono && m.Msg != WM_CREATE && m.Msg != WM_KILLFOCUS)
+            const int WM_CREATE = 0x0001, WM_KILLFOCUS = 0x0008, WM_PAINT = 0x000F, WM_ERASEBKGND = 0x0014;
+            if (onMono && m.Msg != WM_CREATE && m.Msg != WM_KILLFOCUS && m.Msg != WM_PAINT && m.Msg != WM_ERASEBKGND)
                 controlWndProc(control, ref m);
             else
                 axHostWndProc(ref m);
