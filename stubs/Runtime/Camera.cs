@@ -56,7 +56,8 @@ namespace ImagingRuntime
             return frame;
         }
 
-        /// <summary>Films the frame: each row shows the scene shifted by the pan at its field's time.</summary>
+        /// <summary>Films the frame: each row shows the scene shifted by the pan at its field's time
+        /// (mirrored past the scene's right edge).</summary>
         public void Grab(long frame, ImageBuffer target)
         {
             int width = SizeX, height = SizeY;
@@ -68,7 +69,10 @@ namespace ImagingRuntime
                 {
                     int shift = Pan(frame + (y % 2 == 1 ? 0.5 : 0));
                     for (int x = 0; x < width; x++)
-                        pixels[b][y * width + x] = scenePixels[b][y * width + Math.Min(x + shift, width - 1)];
+                    {
+                        int sceneX = x + shift < width ? x + shift : 2 * (width - 1) - (x + shift);
+                        pixels[b][y * width + x] = scenePixels[b][y * width + Math.Max(sceneX, 0)];
+                    }
                 }
             }
             var filmed = new ImageBuffer { SizeX = width, SizeY = height, NumberOfBands = NumberOfBands };

@@ -162,7 +162,10 @@ namespace ImagingRuntime
                 worker = new Thread(() => Run(camera, images, slots, count)) { IsBackground = true, Name = "Digitizer multiple buffering" };
                 worker.Start();
                 if (Operation == DigOperationConstants.M_GRAB)
+                {
+                    worker.Join();
                     Halt(true);
+                }
             }
 
             void Run(Camera camera, ImageBuffer[] images, int[] slots, int count)

@@ -67,7 +67,9 @@ namespace ImagingRuntime
             Bitmap frame = null;
             if (shown != null && shown.IsAllocated)
             {
-                frame = shown.ToBitmap();
+                // 32-bit: Mono's picture box draws nothing of a 24-bit bitmap on X11.
+                using (var pixels = shown.ToBitmap())
+                    frame = new Bitmap(pixels);
                 lock (picture)
                     if (overlay != null)
                         using (var graphics = Graphics.FromImage(frame))
