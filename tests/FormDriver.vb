@@ -4,7 +4,8 @@ Imports System.Threading
 
 ''' <summary>
 ''' Runs a program's form on a thread of its own, as its start does, and drives it through its
-''' controls. Any message box the program shows is closed and its text kept in Messages.
+''' controls. Any message box the program shows is closed and its text (Mono's message box keeps
+''' it in a field) kept in Messages.
 ''' </summary>
 Public Class FormDriver
     Public ReadOnly Form As Form
@@ -12,8 +13,6 @@ Public Class FormDriver
 
     Private Sub New(form As Form)
         Me.Form = form
-        form.Show()
-        Pump()
     End Sub
 
     ''' <summary>Creates the form on an STA thread, runs the test body and closes the form.</summary>
@@ -34,6 +33,8 @@ Public Class FormDriver
                     AddHandler closer.Tick, Sub() CloseMessageBoxes(driver)
                     closer.Start()
                     driver = New FormDriver(create())
+                    driver.Form.Show()
+                    driver.Pump()
                     body(driver)
                 Catch ex As Exception
                     failure = ex
@@ -55,7 +56,8 @@ Public Class FormDriver
     Private Shared Sub CloseMessageBoxes(driver As FormDriver)
         For Each open As Form In System.Windows.Forms.Application.OpenForms.Cast(Of Form)().ToList()
             If driver IsNot Nothing AndAlso open IsNot driver.Form AndAlso open.Modal Then
-                driver.Messages.Add(String.Join(" ", open.Controls.Cast(Of Control)().Select(Function(c) c.Text)))
+                Dim text = open.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                driver.Messages.Add(If(text IsNot Nothing, CStr(text.GetValue(open)), open.Text))
                 open.Close()
             End If
         Next

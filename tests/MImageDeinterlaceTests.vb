@@ -18,6 +18,16 @@ Public Class MImageDeinterlaceTests
             End Sub)
     End Sub
 
+    <Fact>
+    Public Sub ReportsAMissingImageAndEndsOnTheNextClick()
+        FormDriver.Run(AddressOf Create,
+            Sub(driver)
+                Assert.Contains("InterlacedBird.mim", Assert.Single(driver.Messages))
+                driver.Find(Of Button)("cmdNext").PerformClick()
+                driver.WaitFor(Function() driver.Form.IsDisposed)
+            End Sub, New Dictionary(Of String, String) From {{"ACTIVEMIL_IMAGES", IO.Path.GetTempPath()}})
+    End Sub
+
     ''' <summary>Step 2 keeps the even rows and makes each odd row the mean of the even rows around it
     ''' (the last row copies the one above); step 3 reloads and doubles the even rows.</summary>
     <Fact>
