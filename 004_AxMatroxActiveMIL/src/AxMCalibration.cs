@@ -15,6 +15,8 @@ namespace AxMatrox.ActiveMIL.Calibration
         {
         }
 
+        protected override void SetVisibleCore(bool value) { AxHostSupport.SetVisibleCore(this, value, base.SetVisibleCore); }
+
         override protected void AttachInterfaces()
         {
             try

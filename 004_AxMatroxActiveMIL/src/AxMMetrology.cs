@@ -62,6 +62,8 @@ namespace AxMatrox.ActiveMIL.Metrology
             ocx.Calculate();
         }
 
+        protected override void SetVisibleCore(bool value) { AxHostSupport.SetVisibleCore(this, value, base.SetVisibleCore); }
+
         override protected void AttachInterfaces()
         {
             try

@@ -56,6 +56,8 @@ namespace AxMatrox.ActiveMIL.ModelFinder
             ocx.Find();
         }
 
+        protected override void SetVisibleCore(bool value) { AxHostSupport.SetVisibleCore(this, value, base.SetVisibleCore); }
+
         override protected void AttachInterfaces()
         {
             try
