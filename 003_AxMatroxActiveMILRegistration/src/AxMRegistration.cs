@@ -432,6 +432,8 @@ namespace AxMatrox.ActiveMIL.Registration
 		}
 		protected override void SetVisibleCore(bool value) { AxMatrox.ActiveMIL.AxHostSupport.SetVisibleCore(this, value, base.SetVisibleCore); }
 
+		protected override bool ProcessMnemonic(char charCode) { return AxMatrox.ActiveMIL.AxHostSupport.ProcessMnemonic(this, charCode, base.ProcessMnemonic); }
+
 		protected override void AttachInterfaces() 
 		{
 			try {

@@ -58,6 +58,8 @@ namespace AxMatrox.ActiveMIL
 
         protected override void SetVisibleCore(bool value) { AxHostSupport.SetVisibleCore(this, value, base.SetVisibleCore); }
 
+        protected override bool ProcessMnemonic(char charCode) { return AxHostSupport.ProcessMnemonic(this, charCode, base.ProcessMnemonic); }
+
         protected override void AttachInterfaces()
         {
             try

@@ -3071,6 +3071,8 @@ namespace AxMatrox.ActiveMIL
 
         protected override void SetVisibleCore(bool value) { AxHostSupport.SetVisibleCore(this, value, base.SetVisibleCore); }
 
+        protected override bool ProcessMnemonic(char charCode) { return AxHostSupport.ProcessMnemonic(this, charCode, base.ProcessMnemonic); }
+
         override protected void AttachInterfaces()
         {
             try

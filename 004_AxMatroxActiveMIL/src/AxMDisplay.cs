@@ -2528,6 +2528,12 @@ namespace AxMatrox.ActiveMIL
 		// Create the embedded control interfaces.
 		protected override void WndProc(ref Message m) { AxHostSupport.WndProc(this, ref m, base.WndProc); }
 
+		public override bool PreProcessMessage(ref Message msg) { return AxHostSupport.PreProcessMessage(this, ref msg, base.PreProcessMessage); }
+
+		protected override bool IsInputChar(char charCode) { return AxHostSupport.IsInputChar(this, charCode, base.IsInputChar); }
+
+		protected override bool ProcessMnemonic(char charCode) { return AxHostSupport.ProcessMnemonic(this, charCode, base.ProcessMnemonic); }
+
 		protected override void SetVisibleCore(bool value) { AxHostSupport.SetVisibleCore(this, value, base.SetVisibleCore); }
 
 		protected override void AttachInterfaces()

@@ -58,6 +58,8 @@ namespace AxMatrox.ActiveMIL.ModelFinder
 
         protected override void SetVisibleCore(bool value) { AxHostSupport.SetVisibleCore(this, value, base.SetVisibleCore); }
 
+        protected override bool ProcessMnemonic(char charCode) { return AxHostSupport.ProcessMnemonic(this, charCode, base.ProcessMnemonic); }
+
         override protected void AttachInterfaces()
         {
             try
