@@ -24,9 +24,7 @@ namespace ImagingRuntime
             foreach (var host in AllControls(form).OfType<AxHost>())
             {
                 var clsid = new Guid(host.GetType().GetCustomAttribute<AxHost.ClsidAttribute>().Value);
-                var type = typeof(Activation).Assembly.GetTypes().FirstOrDefault(t => t.GUID == clsid && t.IsDefined(typeof(GuidAttribute), false));
-                if (type == null)
-                    continue;
+                var type = typeof(Activation).Assembly.GetTypes().First(t => t.GUID == clsid && t.IsDefined(typeof(GuidAttribute), false));
                 hosts.Add(host);
                 var component = (StandInComponent)Activator.CreateInstance(type);
                 typeof(AxHost).GetField("instance", Any).SetValue(host, component);
