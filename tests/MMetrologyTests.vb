@@ -85,13 +85,17 @@ Public Class MMetrologyTests
             End Using
             blank.Save(IO.Path.Combine(folder, "Hook.tif"), Imaging.ImageFormat.Tiff)
         End Using
-        FormDriver.Run(AddressOf Create,
-            Sub(driver)
-                For s = 2 To 8 : driver.NextStep() : Next
-                Assert.Contains("no occurrence was found", driver.NextStep())
-                driver.Find(Of Button)("cmdNext").PerformClick()
-                driver.Pump()
-                Assert.True(driver.Form.IsDisposed OrElse Not driver.Form.Visible)
-            End Sub, New Dictionary(Of String, String) From {{"ACTIVEMIL_IMAGES", folder}})
+        Try
+            FormDriver.Run(AddressOf Create,
+                Sub(driver)
+                    For s = 2 To 8 : driver.NextStep() : Next
+                    Assert.Contains("no occurrence was found", driver.NextStep())
+                    driver.Find(Of Button)("cmdNext").PerformClick()
+                    driver.Pump()
+                    Assert.True(driver.Form.IsDisposed OrElse Not driver.Form.Visible)
+                End Sub, New Dictionary(Of String, String) From {{"ACTIVEMIL_IMAGES", folder}})
+        Finally
+            IO.Directory.Delete(folder, True)
+        End Try
     End Sub
 End Class
