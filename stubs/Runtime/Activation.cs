@@ -60,6 +60,10 @@ namespace ImagingRuntime
             }
         }
 
+        /// <summary>The images of an array argument (wrappers, names or images; Nothing stays null).</summary>
+        public static ImageBuffer[] UnwrapImages(object array) =>
+            ((IEnumerable)array).Cast<object>().Select(i => (ImageBuffer)Unwrap(i)).ToArray();
+
         /// <summary>The component behind an argument: a wrapper's component, a named control's component,
         /// or the argument itself.</summary>
         public static StandInComponent Unwrap(object value)

@@ -1,7 +1,6 @@
 // Stand-in for the imaging runtime's digitizer: grabs from the simulated camera (Camera.cs) into its
 // image, once, continuously, or into an array of images with multiple buffering.
 using System;
-using System.Collections;
 using System.Linq;
 using System.Runtime.InteropServices;
 using System.Threading;
@@ -152,7 +151,7 @@ namespace ImagingRuntime
             {
                 Halt(true);
                 var camera = digitizer.CameraInUse();
-                var images = ((IEnumerable)Images).Cast<object>().Select(i => (ImageBuffer)Activation.Unwrap(i)).ToArray();
+                var images = Activation.UnwrapImages(Images);
                 var slots = Enumerable.Range(0, images.Length).Where(i => images[i] != null).ToArray();
                 if (slots.Length == 0)
                     throw new ArgumentException("No image to grab into.");

@@ -1,7 +1,6 @@
 // Stand-in for the imaging runtime's image processing control: deinterlacing of one image, and
 // motion-detecting deinterlacing over a few frames.
 using System;
-using System.Collections;
 using System.Linq;
 using System.Reflection;
 using System.Runtime.InteropServices;
@@ -35,7 +34,7 @@ namespace ImagingRuntime
         {
             var frames = SourceImages == null || SourceImages is Missing
                 ? new[] { source1 }
-                : ((IEnumerable)SourceImages).Cast<object>().Select(i => (ImageBuffer)Activation.Unwrap(i)).ToArray();
+                : Activation.UnwrapImages(SourceImages);
             var target = destination;
             if (frames.Length == 0 || frames.Any(f => f == null) || target == null)
                 throw new InvalidOperationException("Deinterlace needs source and destination images.");

@@ -15,7 +15,7 @@ namespace ImagingRuntime
     {
         const int Coarse = 4;
         readonly List<PointF> found = new List<PointF>();
-        Gray model;
+        GrayPlane model;
         int modelX, modelY;
 
         /// <summary>Persisted: the image that Find searches.</summary>
@@ -37,7 +37,7 @@ namespace ImagingRuntime
             var box = ModelRegion.Split(' ').Select(w => int.Parse(w, CultureInfo.InvariantCulture)).ToArray();
             var file = new ImageBuffer();
             file.Load(new Application().ActiveMILImagesPath + ModelFile, true);
-            model = new Gray(file.Pixels()[0], file.SizeX).Cut(box[0], box[1], box[2], box[3]);
+            model = new GrayPlane(file).Cut(box[0], box[1], box[2], box[3]);
             modelX = box[0];
             modelY = box[1];
         }
@@ -48,8 +48,8 @@ namespace ImagingRuntime
             if (model == null)
                 Preprocess();
             var image = (ImageBuffer)Activation.Unwrap(Image);
-            var target = new Gray(image.Pixels()[0], image.SizeX);
-            Gray small = target.Shrink(Coarse), smallModel = model.Shrink(Coarse);
+            var target = new GrayPlane(image);
+            GrayPlane small = target.Shrink(Coarse), smallModel = model.Shrink(Coarse);
             var scores = new double[Math.Max(0, small.Width - smallModel.Width + 1), Math.Max(0, small.Height - smallModel.Height + 1)];
             for (int x = 0; x < scores.GetLength(0); x++)
                 for (int y = 0; y < scores.GetLength(1); y++)
@@ -76,7 +76,7 @@ namespace ImagingRuntime
         }
 
         /// <summary>The best position near a coarse one, to a fraction of a pixel, and its score.</summary>
-        Tuple<PointF, double> Refine(Gray target, int x0, int y0)
+        Tuple<PointF, double> Refine(GrayPlane target, int x0, int y0)
         {
             int bx = 0, by = 0;
             double best = double.MinValue;
@@ -131,52 +131,6 @@ namespace ImagingRuntime
             {
                 get { return calibration; }
                 set { calibration = string.IsNullOrEmpty(value) ? "" : Calibration.Named(value).Host.Name; }
-            }
-        }
-
-        /// <summary>Gray levels as doubles, row-major.</summary>
-        class Gray
-        {
-            public readonly double[] V;
-            public readonly int Width, Height;
-
-            public Gray(double[] values, int width) { V = values; Width = width; Height = values.Length / width; }
-            public Gray(byte[] values, int width) : this(values.Select(b => (double)b).ToArray(), width) { }
-
-            public Gray Cut(int x, int y, int width, int height)
-            {
-                var cut = new double[width * height];
-                for (int j = 0; j < height; j++)
-                    Array.Copy(V, (y + j) * Width + x, cut, j * width, width);
-                return new Gray(cut, width);
-            }
-
-            /// <summary>Block means of factor by factor pixels.</summary>
-            public Gray Shrink(int factor)
-            {
-                int w = Width / factor, h = Height / factor;
-                var small = new double[w * h];
-                for (int y = 0; y < h * factor; y++)
-                    for (int x = 0; x < w * factor; x++)
-                        small[y / factor * w + x / factor] += V[y * Width + x] / (factor * factor);
-                return new Gray(small, w);
-            }
-
-            /// <summary>Normalised cross-correlation of the model with the window at (x, y); 0 on a flat window.</summary>
-            public double Correlate(Gray m, int x, int y)
-            {
-                double si = 0, sii = 0, sm = 0, smm = 0, sim = 0;
-                for (int j = 0; j < m.Height; j++)
-                {
-                    int row = (y + j) * Width + x, mrow = j * m.Width;
-                    for (int i = 0; i < m.Width; i++)
-                    {
-                        double a = V[row + i], b = m.V[mrow + i];
-                        si += a; sii += a * a; sm += b; smm += b * b; sim += a * b;
-                    }
-                }
-                double n = m.Width * m.Height, variance = (n * sii - si * si) * (n * smm - sm * sm);
-                return variance <= 1e-9 ? 0 : (n * sim - si * sm) / Math.Sqrt(variance);
             }
         }
     }

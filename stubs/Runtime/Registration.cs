@@ -1,7 +1,6 @@
 // Stand-in for the imaging runtime's registration: places overlapping images by normalised
 // cross-correlation of their overlap, and composes them into a mosaic.
 using System;
-using System.Collections;
 using System.Drawing;
 using System.Linq;
 using System.Runtime.InteropServices;
@@ -32,7 +31,7 @@ namespace ImagingRuntime
         /// the best matches (a spanning tree); the mosaic's top-left corner becomes (0, 0).</summary>
         public void Calculate(object SourceObjectsArray)
         {
-            var images = Images(SourceObjectsArray);
+            var images = Activation.UnwrapImages(SourceObjectsArray);
             if (images.Length == 0)
                 throw new ArgumentException("No images to register.");
             var pyramids = images.Select(Pyramid).ToArray();
@@ -80,7 +79,7 @@ namespace ImagingRuntime
         /// <summary>Copies every placed image into the destination at its place, later over earlier.</summary>
         public void ComposeMosaic(object SourceImagesArray, object DestinationImage)
         {
-            var images = Images(SourceImagesArray);
+            var images = Activation.UnwrapImages(SourceImagesArray);
             if (images.Length != results.Count)
                 throw new ArgumentException("The images are not those of the last registration.");
             var destination = (ImageBuffer)Activation.Unwrap(DestinationImage);
@@ -117,37 +116,19 @@ namespace ImagingRuntime
             return results.Places[system].Value;
         }
 
-        static ImageBuffer[] Images(object array) =>
-            ((IEnumerable)array).Cast<object>().Select(o => (ImageBuffer)Activation.Unwrap(o)).ToArray();
-
         /// <summary>The image's gray levels at full size, then halved Levels - 1 times.</summary>
-        static Plane[] Pyramid(ImageBuffer image)
+        static GrayPlane[] Pyramid(ImageBuffer image)
         {
-            var pixels = image.Pixels();
-            var gray = new float[image.SizeX * image.SizeY];
-            foreach (var plane in pixels)
-                for (int k = 0; k < gray.Length; k++)
-                    gray[k] += plane[k] / (float)pixels.Length;
-            var levels = new Plane[Levels];
-            levels[0] = new Plane(image.SizeX, image.SizeY, gray);
+            var levels = new GrayPlane[Levels];
+            levels[0] = new GrayPlane(image);
             for (int l = 1; l < Levels; l++)
-            {
-                var f = levels[l - 1];
-                var half = new Plane(f.Width / 2, f.Height / 2, new float[(f.Width / 2) * (f.Height / 2)]);
-                for (int y = 0; y < half.Height; y++)
-                    for (int x = 0; x < half.Width; x++)
-                    {
-                        int k = 2 * y * f.Width + 2 * x;
-                        half.Pixels[y * half.Width + x] = (f.Pixels[k] + f.Pixels[k + 1] + f.Pixels[k + f.Width] + f.Pixels[k + f.Width + 1]) / 4;
-                    }
-                levels[l] = half;
-            }
+                levels[l] = levels[l - 1].Shrink(2);
             return levels;
         }
 
         /// <summary>The shift of b in a's coordinates that correlates best: every shift with enough
         /// overlap at the coarsest level, then +-2 pixels around the doubled shift at each finer one.</summary>
-        Match Register(Plane[] a, Plane[] b)
+        Match Register(GrayPlane[] a, GrayPlane[] b)
         {
             var best = new Match(Point.Empty, -1);
             int top = Levels - 1;
@@ -166,37 +147,13 @@ namespace ImagingRuntime
         }
 
         /// <summary>The shift dx, dy if its overlap is large enough and correlates better than best.</summary>
-        Match Better(Match best, Plane a, Plane b, int dx, int dy)
+        Match Better(Match best, GrayPlane a, GrayPlane b, int dx, int dy)
         {
-            int x0 = Math.Max(0, dx), x1 = Math.Min(a.Width, dx + b.Width);
-            int y0 = Math.Max(0, dy), y1 = Math.Min(a.Height, dy + b.Height);
-            double n = (double)Math.Max(0, x1 - x0) * Math.Max(0, y1 - y0);
+            double n = a.Overlap(b, dx, dy);
             if (n * 100 < MinimumOverlap * Math.Min(a.Width * a.Height, b.Width * b.Height) || n < 2)
                 return best;
-            double sa = 0, sb = 0, saa = 0, sbb = 0, sab = 0;
-            for (int y = y0; y < y1; y++)
-            {
-                int ia = y * a.Width, ib = (y - dy) * b.Width - dx;
-                for (int x = x0; x < x1; x++)
-                {
-                    double va = a.Pixels[ia + x], vb = b.Pixels[ib + x];
-                    sa += va;
-                    sb += vb;
-                    saa += va * va;
-                    sbb += vb * vb;
-                    sab += va * vb;
-                }
-            }
-            double varA = saa - sa * sa / n, varB = sbb - sb * sb / n;
-            double score = varA > 1e-6 && varB > 1e-6 ? (sab - sa * sb / n) / Math.Sqrt(varA * varB) : 0;
+            double score = a.Correlate(b, dx, dy);
             return score > best.Score ? new Match(new Point(dx, dy), score) : best;
-        }
-
-        class Plane
-        {
-            public readonly int Width, Height;
-            public readonly float[] Pixels;
-            public Plane(int width, int height, float[] pixels) { Width = width; Height = height; Pixels = pixels; }
         }
 
         class Match
