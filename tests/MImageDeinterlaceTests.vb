@@ -71,7 +71,8 @@ Public Class MImageDeinterlaceTests
     End Sub
 
     ''' <summary>With the camera filming the bird, the live steps show moving frames; the binary motion
-    ''' image is black and white; step 9 stops the grab thread, so the display then stays still.</summary>
+    ''' image is black and white; step 9 stops the grab thread, so the display then stays still, on
+    ''' the newest processed frame.</summary>
     <Fact>
     Public Sub GrabsLiveFramesUntilStep9()
         FormDriver.Run(AddressOf Create,
@@ -93,6 +94,16 @@ Public Class MImageDeinterlaceTests
                 Dim last = FormDriver.GrayLevels(driver.Shown())
                 Threading.Thread.Sleep(300)
                 Assert.Equal(last, FormDriver.GrayLevels(driver.Shown()))
+                ' Adaptive discard keeps the even field of the frame it processed last: the newest
+                ' one before the buffer grabbed into meanwhile.
+                Dim field = Function(name As String) driver.Form.GetType().GetField(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(driver.Form)
+                Dim processed = DirectCast(DirectCast(field("GrabImages"), Object())((CInt(field("CurrentGrabIndex")) + 3) Mod 4), ImagingRuntime.ImageBuffer)
+                Dim current = FormDriver.GrayLevels(processed.ToBitmap())
+                For y = 0 To last.GetLength(1) - 1 Step 2
+                    For x = 0 To last.GetLength(0) - 1
+                        Assert.Equal(current(x, y), last(x, y))
+                    Next
+                Next
                 Assert.Empty(driver.Messages)
             End Sub, New Dictionary(Of String, String) From {{"ACTIVEMIL_CAMERA", IO.Path.Combine(FormDriver.ImagesFolder, "InterlacedBird.mim")}})
     End Sub

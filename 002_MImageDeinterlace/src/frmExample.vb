@@ -337,11 +337,11 @@ Public Class frmExample
                 ' Define the images in the lag buffer to be used for motion detection processing.
                 For ImageIndex = 0 To (MOTION_DETECT_NUM_FRAMES - 1)
                     ' Define the previous image.
-                    MotionDetectImageIndex = CurrentGrabIndex - MOTION_DETECT_NUM_FRAMES + ImageIndex - 1
+                    MotionDetectImageIndex = CurrentGrabIndex - MOTION_DETECT_NUM_FRAMES + ImageIndex + 1
 
-                    ' The lowest raw index is CurrentGrabIndex - MOTION_DETECT_NUM_FRAMES - 1, at
-                    ' least -4, so one wrap by NUM_GRAB_IMAGES (4) keeps it in range. Example:
-                    ' CurrentGrabIndex 1 gives -3, -2, -1, wrapped to 1, 2, 3.
+                    ' The lowest raw index is CurrentGrabIndex - MOTION_DETECT_NUM_FRAMES + 1, at
+                    ' least -2, so one wrap by NUM_GRAB_IMAGES (4) keeps it in range. Example:
+                    ' CurrentGrabIndex 1 gives -1, 0, 1, wrapped to 3, 0, 1.
                     If (MotionDetectImageIndex < 0) Then
                         MotionDetectImageIndex += NUM_GRAB_IMAGES
                     End If
