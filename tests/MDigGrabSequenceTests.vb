@@ -54,6 +54,9 @@ Public Class MDigGrabSequenceTests
     Public Sub RecordsToTheAviFileAndPlaysItBack()
         RunWithCamera(
             Sub(driver, folder)
+                ' The playback's end enables the buttons again, on the form's own thread.
+                Dim formThread = Threading.Thread.CurrentThread, enabledElsewhere = False
+                AddHandler driver.Find(Of Button)("cmdNext").EnabledChanged, Sub() enabledElsewhere = enabledElsewhere OrElse Threading.Thread.CurrentThread IsNot formThread
                 Dim frames = RecordAndPlayBack(driver, folder)
                 Assert.Equal("DIB ", AviHeader(folder).Item2)
                 Dim replay = driver.Find(Of Button)("cmdReplay")
@@ -62,6 +65,7 @@ Public Class MDigGrabSequenceTests
                 Assert.False(driver.Find(Of Button)("cmdNext").Enabled)
                 driver.WaitFor(Function() driver.Find(Of Button)("cmdNext").Enabled)
                 Assert.StartsWith(frames & " frames replayed at a frame rate of ", driver.Find(Of Label)("lblComment").Text)
+                Assert.False(enabledElsewhere, "The playback thread enabled the buttons.")
                 Assert.Empty(driver.Messages)
             End Sub)
     End Sub

@@ -507,9 +507,10 @@ Partial Public Class frmExample
             AVIHandler.Close()
         End If
 
-        ' A VB event handler runs on the raising thread: here that is the playback thread, or the
-        ' UI thread when PlaybackSequence raises it for zero frames.
-        RaiseEvent PlaybackThreadEndEvent()
+        ' A VB event handler runs on the raising thread, and this one updates the controls, so the
+        ' event is raised on the UI thread. BeginInvoke does not wait, so a closing form joining
+        ' this thread does not block it.
+        BeginInvoke(New MethodInvoker(Sub() RaiseEvent PlaybackThreadEndEvent()))
 
     End Sub
 
@@ -572,6 +573,8 @@ Partial Public Class frmExample
         If MultipleBufferingInProgress Then
             ' Stop the recording of the AVI with a raw grab in process.
             Digitizer.MultipleBuffering.Halt(False)
+            ' As in step 3, the AVI file opened in step 2 is closed once the grab has halted.
+            If checkSaveToDisk.Checked Then AVIHandler.Close()
         ElseIf Not StopPlayback Then
             'playback in progress in a separate thread
             StopPlayback = True
