@@ -155,6 +155,7 @@ Public Class frmExample
                 Registration.Results.Draw(GraphicContext, RegDrawResultsOperationConstants.M_DRAW_INDEX)
 
                 'Draw the bounding box and the center of all input images in the mosaic image.
+                Registration.Results.Draw(GraphicContext, RegDrawResultsOperationConstants.M_DRAW_BOX)
                 For ImageIndex = 1 To Registration.Results.Count
                     ' The center is taken in source-image coordinates, so a 640 x 480 image gives
                     ' 320.0, 240.0. ImageIndex is 1-based, while the array is 0-based.
@@ -167,9 +168,9 @@ Public Class frmExample
                                                    BoxCenterYFp, _
                                                    BoxCenterOutX, _
                                                    BoxCenterOutY)
-                    ' Adding 0.5 before CInt means an output of 319.6 gives 320.
-                    BoxCenterX = CInt(BoxCenterOutX + 0.5)
-                    BoxCenterY = CInt(BoxCenterOutY + 0.5)
+                    ' CInt rounds to the nearest pixel, so an output of 319.6 gives 320.
+                    BoxCenterX = CInt(BoxCenterOutX)
+                    BoxCenterY = CInt(BoxCenterOutY)
                     ' The region is 9 x 9 pixels around the center, so a center of 320 spans 316
                     ' to 324.
                     GraphicContext.DrawingRegion.StartX = BoxCenterX - 4

@@ -20,7 +20,7 @@ namespace ImagingRuntime
         /// <summary>Pyramid levels: the search covers every shift at the coarsest, then refines.</summary>
         const int Levels = 3;
 
-        Outcome results = new Outcome(RegRegistrationStatusConstants.M_NOT_INITIALIZED, new Point?[0], Size.Empty);
+        Outcome results = new Outcome(RegRegistrationStatusConstants.M_NOT_INITIALIZED, new Rectangle?[0], Size.Empty);
 
         /// <summary>Persisted: the overlap two images need, in percent of the smaller one.</summary>
         public double MinimumOverlap { get; set; } = 20;
@@ -73,7 +73,8 @@ namespace ImagingRuntime
                 if (places[i] != null)
                     places[i] = new Point(places[i].Value.X - left, places[i].Value.Y - top);
             var status = placed.Length == images.Length ? RegRegistrationStatusConstants.M_OK : RegRegistrationStatusConstants.M_NOT_ENOUGH_OVERLAP;
-            results = new Outcome(status, places, new Size(right - left, bottom - top));
+            results = new Outcome(status, places.Select((place, i) => place == null ? (Rectangle?)null : new Rectangle(place.Value, new Size(images[i].SizeX, images[i].SizeY))).ToArray(),
+                new Size(right - left, bottom - top));
         }
 
         /// <summary>Copies every placed image into the destination at its place, later over earlier.</summary>
@@ -113,7 +114,7 @@ namespace ImagingRuntime
                 return Point.Empty;
             if (system < 0 || system >= results.Count || results.Places[system] == null)
                 throw new ArgumentException("Image " + system + " has no place in the mosaic.");
-            return results.Places[system].Value;
+            return results.Places[system].Value.Location;
         }
 
         /// <summary>The image's gray levels at full size, then halved Levels - 1 times.</summary>
@@ -163,13 +164,13 @@ namespace ImagingRuntime
             public Match(Point offset, double score) { Offset = offset; Score = score; }
         }
 
-        /// <summary>The places of the images in the mosaic (null: not placed) and the mosaic's size.</summary>
+        /// <summary>The bounding boxes of the images in the mosaic (null: not placed) and the mosaic's size.</summary>
         class Outcome : RegistrationResults, RegistrationMosaicParameters
         {
-            public readonly Point?[] Places;
+            public readonly Rectangle?[] Places;
             readonly Size size;
 
-            public Outcome(RegRegistrationStatusConstants status, Point?[] places, Size size)
+            public Outcome(RegRegistrationStatusConstants status, Rectangle?[] places, Size size)
             {
                 RegistrationStatus = status;
                 Places = places;
@@ -182,16 +183,19 @@ namespace ImagingRuntime
             public int SizeX => size.Width;
             public int SizeY => size.Height;
 
-            /// <summary>Writes each placed image's index near its top-left corner in the mosaic.</summary>
+            /// <summary>Writes each placed image's index near its top-left corner in the mosaic
+            /// (M_DRAW_INDEX), or outlines its bounding box (M_DRAW_BOX).</summary>
             public void Draw(object GraphicContext, RegDrawResultsOperationConstants Operation)
             {
-                if (Operation != RegDrawResultsOperationConstants.M_DRAW_INDEX)
-                    throw new NotSupportedException("Only M_DRAW_INDEX is drawn.");
+                if (Operation != RegDrawResultsOperationConstants.M_DRAW_INDEX && Operation != RegDrawResultsOperationConstants.M_DRAW_BOX)
+                    throw new NotSupportedException("Only M_DRAW_INDEX and M_DRAW_BOX are drawn.");
                 ((GraphicContext)Activation.Unwrap(GraphicContext)).Draw((graphics, pen) =>
                 {
                     using (var font = new Font(FontFamily.GenericSansSerif, 16f, FontStyle.Bold, GraphicsUnit.Pixel))
                         for (int i = 0; i < Places.Length; i++)
-                            if (Places[i] != null)
+                            if (Places[i] != null && Operation == RegDrawResultsOperationConstants.M_DRAW_BOX)
+                                graphics.DrawRectangle(pen, Places[i].Value.X, Places[i].Value.Y, Places[i].Value.Width - 1, Places[i].Value.Height - 1);
+                            else if (Places[i] != null)
                                 graphics.DrawString(i.ToString(), font, pen.Brush, Places[i].Value.X + 4, Places[i].Value.Y + 4);
                 });
             }
