@@ -193,10 +193,13 @@ namespace ImagingRuntime
                 {
                     using (var font = new Font(FontFamily.GenericSansSerif, 16f, FontStyle.Bold, GraphicsUnit.Pixel))
                         for (int i = 0; i < Places.Length; i++)
-                            if (Places[i] != null && Operation == RegDrawResultsOperationConstants.M_DRAW_BOX)
-                                graphics.DrawRectangle(pen, Places[i].Value.X, Places[i].Value.Y, Places[i].Value.Width - 1, Places[i].Value.Height - 1);
-                            else if (Places[i] != null)
-                                graphics.DrawString(i.ToString(), font, pen.Brush, Places[i].Value.X + 4, Places[i].Value.Y + 4);
+                            if (Places[i] is Rectangle box)
+                            {
+                                if (Operation == RegDrawResultsOperationConstants.M_DRAW_BOX)
+                                    graphics.DrawRectangle(pen, box.X, box.Y, box.Width - 1, box.Height - 1);
+                                else
+                                    graphics.DrawString(i.ToString(), font, pen.Brush, box.X + 4, box.Y + 4);
+                            }
                 });
             }
         }
