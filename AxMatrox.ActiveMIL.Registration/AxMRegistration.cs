@@ -340,8 +340,8 @@ namespace AxMatrox.ActiveMIL.Registration
 		{
 		 if (ocx == null) throw new AxHost.InvalidActiveXStateException("CtlShowPropertyPages", AxHost.ActiveXInvokeKind.MethodInvoke);
 		 // The caption slot gets Missing.Value, so it is left for the component to fill, and the
-		 // other arguments are fixed values. The pages value is passed unchanged as given here.
-		 object[] paramsArray = new object[]{(Matrox.ActiveMIL.Registration.RegPropertyPagesConstants)16777215,System.Reflection.Missing.Value,0,true};
+		 // other arguments are fixed values. The pages value is all pages.
+		 object[] paramsArray = new object[]{Matrox.ActiveMIL.Registration.RegPropertyPagesConstants.regAllPropertyPages,System.Reflection.Missing.Value,0,true};
 		 System.Type type = typeof(Matrox.ActiveMIL.Registration.IRegistrationControl);
 		 // Called through reflection because MethodInfo.Invoke accepts Missing.Value for an
 		 // optional parameter, which a direct typed call cannot express for a string.

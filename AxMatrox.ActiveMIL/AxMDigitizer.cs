@@ -2889,7 +2889,7 @@ namespace AxMatrox.ActiveMIL
             object[] aobjParameters = new object[4];
             // Defaults for the parameterless form are all pages, the control's own caption, a
             // parent window handle of 0 and reserved set to true.
-            aobjParameters[0] = Matrox.ActiveMIL.DigPropertyPagesConstants.DigPageAll;
+            aobjParameters[0] = Matrox.ActiveMIL.DigPropertyPagesConstants.digAllPropertyPages;
             aobjParameters[1] = Type.Missing;
             aobjParameters[2] = 0;
             aobjParameters[3] = true;

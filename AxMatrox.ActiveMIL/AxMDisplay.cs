@@ -2086,10 +2086,9 @@ namespace AxMatrox.ActiveMIL
 				throw new AxHost.InvalidActiveXStateException("ClearOverlay", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
 
-			// With no argument, the overlay is cleared using one fixed constant cast to
-			// DispClearOverlayConstants. Callers who need a different clear value use the overload
-			// that takes one.
-			ocx.ClearOverlay( (Matrox.ActiveMIL.DispClearOverlayConstants) 268435456);
+			// With no argument, the overlay is cleared with DispClearOverlayConstants.M_DEFAULT.
+			// Callers who need a different clear value use the overload that takes one.
+			ocx.ClearOverlay(Matrox.ActiveMIL.DispClearOverlayConstants.M_DEFAULT);
 
 
 		}
@@ -2168,9 +2167,9 @@ namespace AxMatrox.ActiveMIL
 			// pages, caption, parent window handle, reserved. Adding, removing or reordering an
 			// entry makes the reflective call fail at run time rather than at compile time.
 			object[] paramArray = new object[4];
-			// The pages argument is a fixed value cast to the pages enumeration. The other
-			// overload lets callers choose the pages themselves.
-			paramArray[0] = (Matrox.ActiveMIL.DispPropertyPagesConstants)16777215;
+			// The pages argument is all pages. The other overload lets callers choose the pages
+			// themselves.
+			paramArray[0] = Matrox.ActiveMIL.DispPropertyPagesConstants.dispAllPropertyPages;
 			// Missing.Value stands in for the optional caption, so the control receives "not
 			// supplied" rather than a null or empty string.
 			paramArray[1] = System.Reflection.Missing.Value;

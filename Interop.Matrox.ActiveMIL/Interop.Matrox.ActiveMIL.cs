@@ -2228,8 +2228,7 @@ namespace Matrox.ActiveMIL
 		digGrabPage = 2,
 		digTriggerPage = 4,
 		digExposurePage = 8,
-		digAllPropertyPages = 16777215,
-		DigPageAll = 16777215
+		digAllPropertyPages = 16777215
 	}
 
 	public enum DigScaleQualityConstants

@@ -10,20 +10,16 @@ Public Class frmExample
     Const SIMPLE_IMAGE_FILE_SOURCE As String = "SingleModel.mim"
     Const COMPLETE_IMAGE_FILE_SOURCE As String = "Hook.tif"
 
-    ''' <summary>
-    ''' These raw values are cast to the enumeration types that Draw, ClearOverlay and
-    ''' PositionFromResult take. Each must equal the library's value for the named option.
-    ''' </summary>
-    Const MIL_METROLOGY_RESULTS_CONTENT_REGIONS As Matrox.ActiveMIL.Metrology.MetDrawingOperationConstants = CType(16, Matrox.ActiveMIL.Metrology.MetDrawingOperationConstants)
-    Const MIL_METROLOGY_RESULTS_CONTENT_FEATURES As Matrox.ActiveMIL.Metrology.MetDrawingOperationConstants = CType(6, Matrox.ActiveMIL.Metrology.MetDrawingOperationConstants)
-    Const MIL_METROLOGY_TOLERANCE_REFERENCE_FEATURES As Matrox.ActiveMIL.Metrology.MetToleranceDrawingOperationConstants = CType(8, Matrox.ActiveMIL.Metrology.MetToleranceDrawingOperationConstants)
+    Const MIL_METROLOGY_RESULTS_CONTENT_REGIONS As Matrox.ActiveMIL.Metrology.MetDrawingOperationConstants = Matrox.ActiveMIL.Metrology.MetDrawingOperationConstants.metDrawRegions
+    Const MIL_METROLOGY_RESULTS_CONTENT_FEATURES As Matrox.ActiveMIL.Metrology.MetDrawingOperationConstants = Matrox.ActiveMIL.Metrology.MetDrawingOperationConstants.metDrawFeatures
+    Const MIL_METROLOGY_TOLERANCE_REFERENCE_FEATURES As Matrox.ActiveMIL.Metrology.MetToleranceDrawingOperationConstants = Matrox.ActiveMIL.Metrology.MetToleranceDrawingOperationConstants.metDrawToleranceReferenceFeatures
     ''' <summary>
     ''' Tolerance status is compared against this value alone.
     ''' </summary>
-    Const MIL_METROLOGY_TOLERANCE_PASS As Matrox.ActiveMIL.Metrology.MetToleranceStatusConstants = CType(2, Matrox.ActiveMIL.Metrology.MetToleranceStatusConstants)
-    Const MIL_METROLOGY_POSITION_FROM_RESULT_NONE As Matrox.ActiveMIL.Metrology.MetPositionFromResultOptionConstants = CType(0, Matrox.ActiveMIL.Metrology.MetPositionFromResultOptionConstants)
-    Const MIL_MOD_DRAW_POSITION_AND_BOX As Matrox.ActiveMIL.ModelFinder.ModDrawResultsOperationConstants = CType(96, Matrox.ActiveMIL.ModelFinder.ModDrawResultsOperationConstants)
-    Const MIL_CLEAR_OVERLAY_DEFAULT As Matrox.ActiveMIL.DispClearOverlayConstants = CType(268435456, Matrox.ActiveMIL.DispClearOverlayConstants)
+    Const MIL_METROLOGY_TOLERANCE_PASS As Matrox.ActiveMIL.Metrology.MetToleranceStatusConstants = Matrox.ActiveMIL.Metrology.MetToleranceStatusConstants.metTolerancePass
+    Const MIL_METROLOGY_POSITION_FROM_RESULT_NONE As Matrox.ActiveMIL.Metrology.MetPositionFromResultOptionConstants = Matrox.ActiveMIL.Metrology.MetPositionFromResultOptionConstants.metPositionFromResultNone
+    Const MIL_MOD_DRAW_POSITION_AND_BOX As Matrox.ActiveMIL.ModelFinder.ModDrawResultsOperationConstants = Matrox.ActiveMIL.ModelFinder.ModDrawResultsOperationConstants.modDrawPositionAndBox
+    Const MIL_CLEAR_OVERLAY_DEFAULT As Matrox.ActiveMIL.DispClearOverlayConstants = Matrox.ActiveMIL.DispClearOverlayConstants.M_DEFAULT
 #End Region
 
 #Region "Class members"
