@@ -362,7 +362,7 @@ namespace AxMatrox.ActiveMIL.Registration
 		 if (ocx == null) throw new AxHost.InvalidActiveXStateException("Modified", AxHost.ActiveXInvokeKind.MethodInvoke);
 		 // Passes a fixed modification type. Callers who need a different type should use the
 		 // overload below.
-		 ocx.Modified(unchecked((int)0x10000000));
+		 ocx.Modified(268435456);
 		}
 		public virtual void Modified(int modificationType)
 		{

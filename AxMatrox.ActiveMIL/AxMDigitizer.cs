@@ -2902,11 +2902,11 @@ namespace AxMatrox.ActiveMIL
             oMethodInfo.Invoke(ocx, aobjParameters);
         }
 
-        public virtual void CtlShowPropertyPages(Matrox.ActiveMIL.DigPropertyPagesConstants pages, String @caption, Int32 hWndParent, Boolean reserved)
+        public virtual void CtlShowPropertyPages(Matrox.ActiveMIL.DigPropertyPagesConstants pages, String caption, Int32 hWndParent, Boolean reserved)
         {
             if (ocx == null)
                 throw new AxHost.InvalidActiveXStateException("CtlShowPropertyPages", AxHost.ActiveXInvokeKind.MethodInvoke);
-            ocx.ShowPropertyPages(pages, @caption, hWndParent, reserved);
+            ocx.ShowPropertyPages(pages, caption, hWndParent, reserved);
         }
 
         public virtual Int32 CtlFocus()

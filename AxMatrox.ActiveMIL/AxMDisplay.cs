@@ -2179,15 +2179,14 @@ namespace AxMatrox.ActiveMIL
 			// The reserved flag is set to true here. The other overload passes whatever the caller
 			// gives.
 			paramArray[3] = true;
-			object[] oarg = paramArray;
-			System.Type targ = typeof(IDisplayControl);
+			System.Type type = typeof(IDisplayControl);
 			// The method is looked up by name on the interface type. If the interface has more
 			// than one member called ShowPropertyPages, GetMethod throws an
 			// AmbiguousMatchException. If it has none, it returns null and the next line throws.
-			System.Reflection.MethodInfo mth = targ.GetMethod("ShowPropertyPages");
+			System.Reflection.MethodInfo methodInfo = type.GetMethod("ShowPropertyPages");
 			// Any exception thrown by the control comes back wrapped in a
 			// TargetInvocationException, unlike the direct call in the other overload.
-			mth.Invoke(ocx, oarg);
+			methodInfo.Invoke(ocx, paramArray);
 		}
 
 		/// <summary>

@@ -205,7 +205,7 @@ namespace ImagingRuntime
             Metrology.Draw(ImageOrGraphicContext, (graphics, pen) =>
             {
                 for (int i = 1; i <= Features.Count; i++)
-                    if (((int)Operation & (int)MetDrawingOperationConstants.metDrawRegions) != 0)
+                    if ((Operation & MetDrawingOperationConstants.metDrawRegions) != 0)
                         Features[i].Definition.DrawRegions(graphics, pen, dx, dy);
                     else
                         Features[i].Draw(graphics, pen);
