@@ -17,20 +17,20 @@ Module ExampleHelpers
    ' **************************************************************************
    Friend Sub AdjustFormFromDigScale(ByVal Example As frmExample, ByVal Digitizer As AxMatrox.ActiveMIL.AxMDigitizer, ByVal ImageBuffer As AxMatrox.ActiveMIL.AxMImage)
 
-      Dim Index As Boolean = False
+      Dim WasAllocated As Boolean = False
       ' Scaled size, e.g. 640 * 0.5 gives a 320 pixel display.
       Example.Display.Width = (Digitizer.SizeX * Digitizer.ScaleX)
       Example.Display.Height = (Digitizer.SizeY * Digitizer.ScaleY)
       ' Free before resizing, and reallocate only if the buffer was allocated on entry, so an
       ' unallocated buffer stays unallocated.
       If (ImageBuffer.IsAllocated) Then
-         Index = True
+         WasAllocated = True
          ImageBuffer.Free()
       End If
       ImageBuffer.SizeX = (Digitizer.SizeX * Digitizer.ScaleX)
       ImageBuffer.SizeY = (Digitizer.SizeY * Digitizer.ScaleY)
       ImageBuffer.NumberOfBands = Digitizer.NumberOfBands
-      If (Index) Then ImageBuffer.Allocate()
+      If (WasAllocated) Then ImageBuffer.Allocate()
 
       ' Order matters: the display must be sized first because this reads its width, and
       ' SetFormSize must come after because it reads where cmdNext ends up.
@@ -46,16 +46,16 @@ Module ExampleHelpers
    ' **************************************************************************
    Friend Sub AdjustFormFromDigSize(ByVal Example As frmExample, ByVal Digitizer As AxMatrox.ActiveMIL.AxMDigitizer, ByVal ImageBuffer As AxMatrox.ActiveMIL.AxMImage)
 
-      Dim Index As Boolean = False
+      Dim WasAllocated As Boolean = False
       Example.Display.Width = Digitizer.SizeX
       Example.Display.Height = Digitizer.SizeY
       If (ImageBuffer.IsAllocated) Then
-         Index = True
+         WasAllocated = True
          ImageBuffer.Free()
       End If
       ImageBuffer.SizeX = Digitizer.SizeX
       ImageBuffer.SizeY = Digitizer.SizeY
-      If (Index) Then ImageBuffer.Allocate()
+      If (WasAllocated) Then ImageBuffer.Allocate()
 
       AdjustCommentTextAndNextButton(Example)
       SetFormSize(Example)
@@ -126,13 +126,12 @@ Module ExampleHelpers
    Private Sub SetFormSize(ByVal Example As frmExample)
 
       With Example
-         ' displayHeight holds a width: the display plus the same margin on both sides.
-         Dim displayHeight As Long = .Display.Width + 2 * (.Display.Left)
-         Dim displayWidth As Long = .cmdNext.Left + .cmdNext.Width + .lblStep.Left
-         If (displayWidth > displayHeight) Then
-            .Width = displayWidth + 8
+         Dim formRightSide As Long = .Display.Width + 2 * (.Display.Left)
+         Dim cmdNextRightSide As Long = .cmdNext.Left + .cmdNext.Width + .lblStep.Left
+         If (cmdNextRightSide > formRightSide) Then
+            .Width = cmdNextRightSide + 8
          Else
-            .Width = displayHeight + 8
+            .Width = formRightSide + 8
          End If
          .Height = .Display.Top + .Display.Height + .lblStep.Left + 34
       End With

@@ -105,10 +105,10 @@ Partial Public Class frmExample
             ' End the playback handling.
             AddHandler PlaybackThreadEndEvent, AddressOf OnPlaybackThreadSubEnd
 
-        Catch Source As Exception
+        Catch ex As Exception
 
-            MessageBox.Show(Source.Message & Chr(13) & Chr(10) & Chr(13) & Chr(10) & _
-                            "Click <Next> or press <Enter> to end. ", Source.Source)
+            MessageBox.Show(ex.Message & Chr(13) & Chr(10) & Chr(13) & Chr(10) & _
+                            "Click <Next> or press <Enter> to end. ", ex.Source)
 
             ' End the example.
             StepNumber = 0
@@ -203,7 +203,7 @@ Partial Public Class frmExample
                         If (MaxSequenceImage >= NB_IMAGE_MAX + 1) Then
                             AllocationOK = False
                         End If
-                    Catch Source As Exception
+                    Catch ex As Exception
                         AllocationOK = False
                     End Try
 

@@ -56,8 +56,8 @@ Public Class FormDriver
     Private Shared Sub CloseMessageBoxes(driver As FormDriver)
         For Each open As Form In System.Windows.Forms.Application.OpenForms.Cast(Of Form)().ToList()
             If driver IsNot Nothing AndAlso open IsNot driver.Form AndAlso open.Modal Then
-                Dim text = open.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-                driver.Messages.Add(If(text IsNot Nothing, CStr(text.GetValue(open)), open.Text))
+                Dim textField = open.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                driver.Messages.Add(If(textField IsNot Nothing, CStr(textField.GetValue(open)), open.Text))
                 open.Close()
             End If
         Next

@@ -14,7 +14,7 @@ namespace ImagingRuntime
 {
     public static class Activation
     {
-        const BindingFlags Any = BindingFlags.Public | BindingFlags.NonPublic | BindingFlags.Instance;
+        const BindingFlags InstanceMembers = BindingFlags.Public | BindingFlags.NonPublic | BindingFlags.Instance;
 
         /// <summary>Gives every AxHost control of the form its stand-in component, then applies the
         /// controls' persisted properties (string resources named ControlName.Property).</summary>
@@ -27,8 +27,8 @@ namespace ImagingRuntime
                 var type = typeof(Activation).Assembly.GetTypes().First(t => t.GUID == clsid && t.IsDefined(typeof(GuidAttribute), false));
                 hosts.Add(host);
                 var component = (StandInComponent)Activator.CreateInstance(type);
-                typeof(AxHost).GetField("instance", Any).SetValue(host, component);
-                typeof(AxHost).GetMethod("AttachInterfaces", Any).Invoke(host, null);
+                typeof(AxHost).GetField("instance", InstanceMembers).SetValue(host, component);
+                typeof(AxHost).GetMethod("AttachInterfaces", InstanceMembers).Invoke(host, null);
                 var multicaster = host.GetType().Assembly.GetType(host.GetType().FullName + "EventMulticaster");
                 if (multicaster != null)
                     component.Sink = Activator.CreateInstance(multicaster, host);
@@ -46,7 +46,7 @@ namespace ImagingRuntime
             foreach (var host in hosts)
                 Unwrap(host).Activated();
             // AxHost.Dispose releases its instance as a COM object, which a stand-in is not.
-            form.FormClosed += (sender, e) => hosts.ForEach(host => typeof(AxHost).GetField("instance", Any).SetValue(host, null));
+            form.FormClosed += (sender, e) => hosts.ForEach(host => typeof(AxHost).GetField("instance", InstanceMembers).SetValue(host, null));
             typeof(AxHost).GetField("runningOnWindows", BindingFlags.NonPublic | BindingFlags.Static).SetValue(null, true);
         }
 
@@ -69,7 +69,7 @@ namespace ImagingRuntime
         public static StandInComponent Unwrap(object value)
         {
             if (value is AxHost host)
-                return typeof(AxHost).GetField("instance", Any).GetValue(host) as StandInComponent;
+                return typeof(AxHost).GetField("instance", InstanceMembers).GetValue(host) as StandInComponent;
             if (value is string name)
                 return StandInComponent.Named(name);
             return value as StandInComponent;

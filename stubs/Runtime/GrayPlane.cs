@@ -7,10 +7,10 @@ namespace ImagingRuntime
     /// <summary>Gray levels as doubles, row-major.</summary>
     class GrayPlane
     {
-        public readonly double[] V;
+        public readonly double[] Values;
         public readonly int Width, Height;
 
-        public GrayPlane(double[] values, int width) { V = values; Width = width; Height = values.Length / width; }
+        public GrayPlane(double[] values, int width) { Values = values; Width = width; Height = values.Length / width; }
 
         /// <summary>The image's gray levels: the mean of its bands.</summary>
         public GrayPlane(ImageBuffer image) : this(Mean(image.Pixels()), image.SizeX) { }
@@ -28,7 +28,7 @@ namespace ImagingRuntime
         {
             var cut = new double[width * height];
             for (int j = 0; j < height; j++)
-                Array.Copy(V, (y + j) * Width + x, cut, j * width, width);
+                Array.Copy(Values, (y + j) * Width + x, cut, j * width, width);
             return new GrayPlane(cut, width);
         }
 
@@ -39,7 +39,7 @@ namespace ImagingRuntime
             var small = new double[w * h];
             for (int y = 0; y < h * factor; y++)
                 for (int x = 0; x < w * factor; x++)
-                    small[y / factor * w + x / factor] += V[y * Width + x] / (factor * factor);
+                    small[y / factor * w + x / factor] += Values[y * Width + x] / (factor * factor);
             return new GrayPlane(small, w);
         }
 
@@ -59,7 +59,7 @@ namespace ImagingRuntime
                 int ia = y * Width, ib = (y - dy) * b.Width - dx;
                 for (int x = x0; x < x1; x++)
                 {
-                    double va = V[ia + x], vb = b.V[ib + x];
+                    double va = Values[ia + x], vb = b.Values[ib + x];
                     sa += va;
                     sb += vb;
                     saa += va * va;

@@ -103,13 +103,13 @@ namespace ImagingRuntime
             if (Path.GetExtension(FileName).Equals(".avi", StringComparison.OrdinalIgnoreCase))
                 return AviFile.Inquire(FileName, Parameter);
             using (var stream = File.OpenRead(FileName))
-            using (var bitmap = System.Drawing.Image.FromStream(stream, false, false))
+            using (var picture = System.Drawing.Image.FromStream(stream, false, false))
                 switch (Parameter)
                 {
                     case ImParameterConstants.imSizeX:
-                    case ImParameterConstants.M_SIZE_X: return bitmap.Width;
+                    case ImParameterConstants.M_SIZE_X: return picture.Width;
                     case ImParameterConstants.imSizeY:
-                    case ImParameterConstants.M_SIZE_Y: return bitmap.Height;
+                    case ImParameterConstants.M_SIZE_Y: return picture.Height;
                     case ImParameterConstants.M_NUMBER_OF_FRAMES: return 1;
                     default: throw new ArgumentException("Cannot inquire " + Parameter + " on " + FileName + ".");
                 }
@@ -172,8 +172,8 @@ namespace ImagingRuntime
 
         void FromBitmap(Bitmap bitmap, bool resize)
         {
-            var gray = Read(bitmap, 3);
-            bool isGray = gray[0].SequenceEqual(gray[1]) && gray[1].SequenceEqual(gray[2]);
+            var rgb = Read(bitmap, 3);
+            bool isGray = rgb[0].SequenceEqual(rgb[1]) && rgb[1].SequenceEqual(rgb[2]);
             if (resize)
             {
                 SizeX = bitmap.Width;

@@ -44,10 +44,10 @@ namespace ImagingRuntime
             switch (parameters.DeinterlaceType)
             {
                 case ImpDeinterlaceTypeConstants.impDeinterlaceAverage:
-                    Rebuild(pixels, width, height, x => true, true);
+                    Rebuild(pixels, width, height, i => true, true);
                     break;
                 case ImpDeinterlaceTypeConstants.impDeinterlaceDiscard:
-                    Rebuild(pixels, width, height, x => true, false);
+                    Rebuild(pixels, width, height, i => true, false);
                     break;
                 default:
                     var motion = parameters.MotionDetection;

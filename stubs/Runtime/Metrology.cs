@@ -51,7 +51,7 @@ namespace ImagingRuntime
 
         /// <summary>The feature definitions: only their global frame is used.</summary>
         public object Features => frame;
-        public object Tolerances => new MetrologyItems<MetrologyTolerance>(tolerances);
+        public object Tolerances => new OneBasedItems<MetrologyTolerance>(tolerances);
 
         public object Results
         {
@@ -76,10 +76,10 @@ namespace ImagingRuntime
     }
 
     /// <summary>A 1-based collection; its indexer is the default member that late-bound callers index.</summary>
-    public class MetrologyItems<T>
+    public class OneBasedItems<T>
     {
         protected readonly List<T> List;
-        public MetrologyItems(IEnumerable<T> items) { List = items.ToList(); }
+        public OneBasedItems(IEnumerable<T> items) { List = items.ToList(); }
         public T this[int Index] => List[Index - 1];
         public int Count => List.Count;
     }
@@ -193,11 +193,11 @@ namespace ImagingRuntime
             var found = new List<MetrologyFeature>();
             foreach (var definition in definitions)
                 found.Add(new MetrologyFeature(definition, edges, dx, dy, scale, found));
-            Features = new MetrologyItems<MetrologyFeature>(found);
+            Features = new OneBasedItems<MetrologyFeature>(found);
             Tolerances = new MetrologyToleranceResults(tolerances.Select(t => new MetrologyToleranceResult(t, found, scale)));
         }
 
-        public MetrologyItems<MetrologyFeature> Features { get; }
+        public OneBasedItems<MetrologyFeature> Features { get; }
         public MetrologyToleranceResults Tolerances { get; }
 
         public void Draw(object ImageOrGraphicContext, MetDrawingOperationConstants Operation)
@@ -243,11 +243,11 @@ namespace ImagingRuntime
             return Definition.Kind == "segment" ? new[] { (s[0] + s[2]) / 2, (s[1] + s[3]) / 2 } : new[] { s[0], s[1] };
         }
 
-        public MetrologyItems<MetrologyCircle> Circles => new MetrologyItems<MetrologyCircle>(
+        public OneBasedItems<MetrologyCircle> Circles => new OneBasedItems<MetrologyCircle>(
             Shapes.Where(s => Definition.Kind == "circle").Select(s => new MetrologyCircle(s, scale)));
-        public MetrologyItems<MetrologySegment> Segments => new MetrologyItems<MetrologySegment>(
+        public OneBasedItems<MetrologySegment> Segments => new OneBasedItems<MetrologySegment>(
             Shapes.Where(s => Definition.Kind == "segment").Select(s => new MetrologySegment(s, scale)));
-        public MetrologyItems<MetrologyPoint> Points => new MetrologyItems<MetrologyPoint>(
+        public OneBasedItems<MetrologyPoint> Points => new OneBasedItems<MetrologyPoint>(
             Shapes.Where(s => Definition.Kind == "point").Select(s => new MetrologyPoint(s, scale)));
 
         internal void Draw(Graphics graphics, Pen pen)
@@ -267,29 +267,29 @@ namespace ImagingRuntime
 
     public class MetrologyCircle : MetrologyResultsFeatureCircle
     {
-        readonly double[] s; readonly double scale;
-        internal MetrologyCircle(double[] shape, double scale) { s = shape; this.scale = scale; }
-        public double X => s[0] * scale;
-        public double Y => s[1] * scale;
-        public double Radius => s[2] * scale;
+        readonly double[] shape; readonly double scale;
+        internal MetrologyCircle(double[] shape, double scale) { this.shape = shape; this.scale = scale; }
+        public double X => shape[0] * scale;
+        public double Y => shape[1] * scale;
+        public double Radius => shape[2] * scale;
     }
 
     public class MetrologySegment : MetrologyResultsFeatureSegment
     {
-        readonly double[] s; readonly double scale;
-        internal MetrologySegment(double[] shape, double scale) { s = shape; this.scale = scale; }
-        public double Length => Math.Sqrt((s[2] - s[0]) * (s[2] - s[0]) + (s[3] - s[1]) * (s[3] - s[1])) * scale;
+        readonly double[] shape; readonly double scale;
+        internal MetrologySegment(double[] shape, double scale) { this.shape = shape; this.scale = scale; }
+        public double Length => Math.Sqrt((shape[2] - shape[0]) * (shape[2] - shape[0]) + (shape[3] - shape[1]) * (shape[3] - shape[1])) * scale;
     }
 
     public class MetrologyPoint : MetrologyResultsFeaturePoint
     {
-        readonly double[] s; readonly double scale;
-        internal MetrologyPoint(double[] shape, double scale) { s = shape; this.scale = scale; }
-        public double X => s[0] * scale;
-        public double Y => s[1] * scale;
+        readonly double[] shape; readonly double scale;
+        internal MetrologyPoint(double[] shape, double scale) { this.shape = shape; this.scale = scale; }
+        public double X => shape[0] * scale;
+        public double Y => shape[1] * scale;
     }
 
-    public class MetrologyToleranceResults : MetrologyItems<MetrologyToleranceResult>
+    public class MetrologyToleranceResults : OneBasedItems<MetrologyToleranceResult>
     {
         internal MetrologyToleranceResults(IEnumerable<MetrologyToleranceResult> items) : base(items) { }
 

@@ -27,7 +27,7 @@ namespace ImagingRuntime
         /// <summary>Persisted: the least correlation (0 to 1) an occurrence must reach.</summary>
         public double Acceptance { get; set; } = 0.8;
 
-        public object Models { get; } = new MetrologyItems<Model>(new[] { new Model() });
+        public object Models { get; } = new OneBasedItems<Model>(new[] { new Model() });
         public ModelFinderResults Results => this;
         public int Count => found.Count;
 
@@ -80,13 +80,13 @@ namespace ImagingRuntime
         {
             int bx = 0, by = 0;
             double best = double.MinValue;
-            var s = new Dictionary<Point, double>();
+            var cache = new Dictionary<Point, double>();
             Func<int, int, double> score = (x, y) =>
             {
                 var key = new Point(x, y);
-                if (!s.ContainsKey(key))
-                    s[key] = x < 0 || y < 0 || x + model.Width > target.Width || y + model.Height > target.Height ? -1 : target.Correlate(model, x, y);
-                return s[key];
+                if (!cache.ContainsKey(key))
+                    cache[key] = x < 0 || y < 0 || x + model.Width > target.Width || y + model.Height > target.Height ? -1 : target.Correlate(model, x, y);
+                return cache[key];
             };
             for (int x = x0 - Coarse - 1; x <= x0 + Coarse + 1; x++)
                 for (int y = y0 - Coarse - 1; y <= y0 + Coarse + 1; y++)
