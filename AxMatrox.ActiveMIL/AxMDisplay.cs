@@ -2523,7 +2523,6 @@ namespace AxMatrox.ActiveMIL
 			}
 		}
 
-		// Create the embedded control interfaces.
 		protected override void WndProc(ref Message m) { AxHostSupport.WndProc(this, ref m, base.WndProc); }
 
 		public override bool PreProcessMessage(ref Message msg) { return AxHostSupport.PreProcessMessage(this, ref msg, base.PreProcessMessage); }
@@ -2534,6 +2533,7 @@ namespace AxMatrox.ActiveMIL
 
 		protected override void SetVisibleCore(bool value) { AxHostSupport.SetVisibleCore(this, value, base.SetVisibleCore); }
 
+		// Create the embedded control interfaces.
 		protected override void AttachInterfaces()
 		{
 			// If the cast or GetOcx fails, the exception is swallowed and the field stays null.

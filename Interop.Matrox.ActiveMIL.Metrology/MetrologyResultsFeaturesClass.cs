@@ -27,7 +27,7 @@ namespace Matrox.ActiveMIL.Metrology
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), TypeLibFunc(TypeLibFuncFlags.FHidden), DispId(-4)] [return: MarshalAs(UnmanagedType.CustomMarshaler, MarshalTypeRef=typeof(EnumeratorToEnumVariantMarshaler))]
         public virtual extern IEnumerator GetEnumerator();
         /// <summary>
-        /// Item is passed to the component unchanged, with no managed bounds check.
+        /// Index is passed to the component unchanged, with no managed bounds check.
         /// </summary>
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime), DispId(0)] [return: MarshalAs(UnmanagedType.Interface)]
         public virtual extern MetrologyResultsFeature Item([In] int Index);

@@ -5,7 +5,7 @@ namespace Matrox.ActiveMIL.StringReader {
     using System.Runtime.InteropServices;
     
     /// <summary>
-    /// Flag values that can be OR-ed together. The four drawing flags are single bits (1, 2, 4, 8
+    /// Flag values that can be OR-ed together. The five drawing flags are single bits (1, 2, 4, 8
     /// and 16), and strResultOriginalPosition is a higher bit (0x100000), so it can be added to any
     /// of them, for example strDrawResultString | strResultOriginalPosition = 1048577.
     /// </summary>
