@@ -90,6 +90,9 @@ Public Class MImageDeinterlaceTests
                                    Return levels.All(Function(v) v = 0 OrElse v = 255) AndAlso levels.Contains(255) AndAlso levels.Contains(0)
                                End Function)
                 driver.NextStep()
+                ' The adaptive output has gray levels; waiting for it keeps a binary frame from
+                ' being the last one shown.
+                driver.WaitFor(Function() FormDriver.GrayLevels(driver.Shown()).Cast(Of Integer).Any(Function(v) v <> 0 AndAlso v <> 255))
                 Assert.StartsWith("This is the last grabbed image.", driver.NextStep())
                 Dim last = FormDriver.GrayLevels(driver.Shown())
                 Threading.Thread.Sleep(300)
